@@ -1,0 +1,167 @@
+Imports System.Xml
+Public Class BookPreview
+    Dim m_PanStartPoint As New System.Drawing.Point
+
+    ''' <summary>
+    ''' Holds at most 1000 image paths, indexed 0 to 999.
+    ''' </summary>
+    Dim PageList(999) As String
+    Dim PageAmount As Integer
+
+
+    Dim bmp As Bitmap
+    Dim CurrentPage As Integer = 0
+    Dim ZoomFactor As Double = 1
+    Public BookID As Integer
+    Public ChapterID As Integer
+
+    Private Sub BookPreview_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Dim Doc As New XmlDocument()
+        Doc.Load("data/library/books.xml")
+        Dim NoodeList As XmlNodeList = Doc.SelectNodes("/library/book")
+        ' BookID and ChapterID are zero-based positions in document order, not attribute values,
+        ' and must be set before the form loads.
+        NoodeList = NoodeList.Item(BookID).SelectNodes("chapter")
+        NoodeList = NoodeList.Item(ChapterID).SelectNodes("page")
+        Dim Page As XmlNode
+        Dim i As Integer = 0
+        For Each Page In NoodeList
+            PageList(i) = Page.Attributes.GetNamedItem("image").Value
+            i += 1
+        Next
+        ' PageAmount is the last page index, not the count: 5 pages give 4.
+        PageAmount = i - 1
+        ChangePage(0)
+    End Sub
+
+
+
+    Private Sub PageViewer_MouseDown(ByVal sender As System.Object,
+                 ByVal e As System.Windows.Forms.MouseEventArgs) Handles PageViewer.MouseDown
+
+        Me.Cursor = Cursors.NoMove2D
+        m_PanStartPoint = New Point(e.X, e.Y)
+
+    End Sub
+
+
+    Private Sub PageViewer_MouseUp(ByVal sender As System.Object,
+                 ByVal e As System.Windows.Forms.MouseEventArgs) Handles PageViewer.MouseUp
+        Me.Cursor = Cursors.Default
+    End Sub
+
+
+    Private Sub PageViewer_MouseMove(ByVal sender As System.Object,
+                    ByVal e As System.Windows.Forms.MouseEventArgs) Handles PageViewer.MouseMove
+
+        Dim DeltaX As Integer
+        Dim DeltaY As Integer
+        ' Pan image if left button is down and the mouse has moved.
+        If (e.Button = Windows.Forms.MouseButtons.Left) Then
+            DeltaX = m_PanStartPoint.X - e.X
+            DeltaY = m_PanStartPoint.Y - e.Y
+            ' The AutoScrollPosition getter returns negative offsets, but the setter takes
+            ' positive ones. Scrolled 100 right reads as -100, so a 20-pixel drag left gives 20 -
+            ' (-100) = 120.
+            PagePanel.AutoScrollPosition = New Point(DeltaX - PagePanel.AutoScrollPosition.X,
+                DeltaY - PagePanel.AutoScrollPosition.Y)
+        End If
+    End Sub
+
+
+    Private Sub GetZoom(zoomSize As String, zoomIn As Boolean)
+        If zoomIn = True Then
+            ZoomFactor *= zoomSize
+        Else
+            ZoomFactor /= zoomSize
+        End If
+        ' Scaling always starts from the unzoomed page, so repeated steps do not compound
+        ' resampling loss.
+        Dim newWidth = CInt(bmp.Width * ZoomFactor)
+        Dim newHeight = CInt(bmp.Height * ZoomFactor)
+
+        Dim bmpZoom As New Bitmap(newWidth, newHeight)
+
+        Dim g As Graphics = Graphics.FromImage(bmpZoom)
+        g.DrawImage(bmp, 0, 0, bmpZoom.Width, bmpZoom.Height)
+
+        PageViewer.Image = bmpZoom
+        Dim m_ScrollSize As New System.Drawing.Size(PageViewer.Image.Width, PageViewer.Image.Height)
+        PagePanel.AutoScrollMinSize = m_ScrollSize
+
+        ' With 1.5 steps from 1, zoom-in disables after 3 steps (3.375) and zoom-out after 5 steps
+        ' (about 0.132).
+        If ZoomFactor > 3 Then
+            ZoomToolStripMenuItem1.Enabled = False
+            ZoomToolStripMenuItem.Enabled = True
+        ElseIf ZoomFactor < 0.14 Then
+            ZoomToolStripMenuItem1.Enabled = True
+            ZoomToolStripMenuItem.Enabled = False
+        Else
+            ZoomToolStripMenuItem1.Enabled = True
+            ZoomToolStripMenuItem.Enabled = True
+        End If
+        GC.Collect()
+    End Sub
+
+
+    Private Sub ChangePage(mode As Integer)
+        Try
+            ' Mode 0 reloads the current page at zoom 1, which also undoes any rotation.
+            If mode = 0 Then
+                ZoomFactor = 1
+            ElseIf mode = 1 Then
+                CurrentPage += 1
+                PageToolStripMenuItem.Enabled = True
+                If CurrentPage = PageAmount Then
+                    PageToolStripMenuItem1.Enabled = False
+                End If
+            ElseIf mode = -1 Then
+                CurrentPage -= 1
+                PageToolStripMenuItem1.Enabled = True
+                If CurrentPage = 0 Then
+                    PageToolStripMenuItem.Enabled = False
+                End If
+            End If
+            bmp = New Bitmap(Image.FromFile("data/library/" & PageList(CurrentPage)))
+            PageViewer.Image = bmp
+            If ZoomFactor <> 1 Then
+                ' A factor of 1 reapplies the current zoom to the newly loaded page.
+                GetZoom(1, True)
+            Else
+                GC.Collect()
+            End If
+        Catch
+            MsgBox("Page does not exist!", MsgBoxStyle.Critical, "Book Preview")
+        End Try
+    End Sub
+
+
+    Private Sub ZoomToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ZoomToolStripMenuItem1.Click
+        GetZoom(1.5, True)
+    End Sub
+
+    Private Sub ZoomToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomToolStripMenuItem.Click
+        GetZoom(1.5, False)
+    End Sub
+
+    Private Sub ResetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetToolStripMenuItem.Click
+        ChangePage(0)
+    End Sub
+
+    Private Sub PageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PageToolStripMenuItem.Click
+        ChangePage(-1)
+    End Sub
+
+    Private Sub PageToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PageToolStripMenuItem1.Click
+        ChangePage(1)
+    End Sub
+
+    Private Sub RotateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RotateToolStripMenuItem.Click
+        ' Rotation changes only the displayed image, so the next zoom or page change redraws the
+        ' page unrotated.
+        Dim btm As New Bitmap(PageViewer.Image)
+        btm.RotateFlip(RotateFlipType.Rotate90FlipNone)
+        PageViewer.Image = btm
+    End Sub
+End Class
