@@ -8,18 +8,19 @@ Module Screen
     ' Title and text of each box that Answer clicked, oldest first.
     Public ReadOnly Boxes As New List(Of String)
 
-    ' Makes a new working folder holding data/library/books.xml and, for each name given, a
-    ' small image drawn at data/library/<name>.
+    ' Makes a new working folder holding data/library/books.xml and, for each name given, an
+    ' image drawn at data/library/<name>, each 10 pixels wider than the one before.
     Sub NewLibrary(booksXml As String, ParamArray images() As String)
         Dim folder = Path.Combine(Path.GetTempPath(), "bookshelf-tests", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(folder, "data", "library"))
         Directory.SetCurrentDirectory(folder)
         File.WriteAllText("data/library/books.xml", booksXml)
-        For Each name In images
-            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine("data/library", name)))
-            Using picture As New Bitmap(40, 60)
+        For i = 0 To images.Length - 1
+            Dim name = Path.Combine("data/library", images(i))
+            Directory.CreateDirectory(Path.GetDirectoryName(name))
+            Using picture As New Bitmap(40 + 10 * i, 60)
                 Graphics.FromImage(picture).Clear(Color.SteelBlue)
-                picture.Save(Path.Combine("data/library", name), Imaging.ImageFormat.Png)
+                picture.Save(name, Imaging.ImageFormat.Png)
             End Using
         Next
         Boxes.Clear()
@@ -28,24 +29,39 @@ Module Screen
     ' Answers the next box that opens: types text into its text box when given, then clicks
     ' the button labelled button.
     Sub Answer(button As String, Optional text As String = Nothing)
+        OnNextForm(
+            Function(box)
+                Dim controls = AllControls(box)
+                Dim target = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = button)
+                If target Is Nothing Then Return False
+                Dim message = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                Boxes.Add(box.Text & ": " & If(message IsNot Nothing, message.GetValue(box),
+                    String.Join(" ", controls.OfType(Of Control)().Where(Function(c) TypeOf c Is Label OrElse TypeOf c Is TextBox).Select(Function(c) c.Text).Where(Function(t) t <> ""))))
+                If text IsNot Nothing Then controls.OfType(Of TextBox)().First().Text = text
+                target.PerformClick()
+                Return True
+            End Function)
+    End Sub
+
+    ' Hands each form that opens from now on to act, until act returns True for one of them.
+    Sub OnNextForm(act As Func(Of Form, Boolean))
         Dim known = Application.OpenForms.Cast(Of Form)().ToList()
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
-                For Each box In Application.OpenForms.Cast(Of Form)().Except(known).ToList()
-                    Dim controls = AllControls(box)
-                    Dim target = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = button)
-                    If target Is Nothing Then Continue For
-                    timer.Stop()
-                    Dim message = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                    Boxes.Add(box.Text & ": " & If(message IsNot Nothing, message.GetValue(box),
-                        String.Join(" ", controls.OfType(Of Label)().Select(Function(l) l.Text))))
-                    If text IsNot Nothing Then controls.OfType(Of TextBox)().First().Text = text
-                    target.PerformClick()
-                    Exit For
+                For Each opened In Application.OpenForms.Cast(Of Form)().Except(known).ToList()
+                    If act(opened) Then
+                        timer.Stop()
+                        Exit For
+                    End If
                 Next
             End Sub
         timer.Start()
+    End Sub
+
+    ' Calls a control's protected On<Event> method, as a user's action would.
+    Sub Raise(control As Control, method As String, Optional e As EventArgs = Nothing)
+        control.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {If(e, EventArgs.Empty)})
     End Sub
 
     Private Function AllControls(parent As Control) As List(Of Control)

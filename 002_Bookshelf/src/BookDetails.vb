@@ -15,7 +15,7 @@ Public Class BookDetails
         Try
             ' Any failure, such as a missing attribute, file or index, shows the bundled
             ' placeholder instead.
-            BookCover.Image = Image.FromFile("data\library\" & (root(book).Attributes.GetNamedItem("cover").Value))
+            BookCover.Image = Image.FromFile("data/library/" & (root(book).Attributes.GetNamedItem("cover").Value))
         Catch
             BookCover.Image = My.Resources.no_cover
         End Try

@@ -24,7 +24,7 @@ Public Class Bookshelf
         Updater.UpdateLibrary()
     End Sub
     Sub LoadDatabaseURL()
-        If File.Exists("data\library.conf") Then
+        If File.Exists("data/library.conf") Then
             Dim reader = My.Computer.FileSystem.OpenTextFileReader("data\library.conf")
             DatabaseURL = reader.ReadLine()
             reader.Close()
@@ -41,7 +41,7 @@ Public Class Bookshelf
         Dim Books As XmlNodeList = Xml.SelectNodes("/library/book")
         For Each Book As XmlNode In Books
             Try
-                CoversList.Images.Add(Image.FromFile("data\library\" & Book.Attributes.GetNamedItem("cover").Value))
+                CoversList.Images.Add(Image.FromFile("data/library/" & Book.Attributes.GetNamedItem("cover").Value))
             Catch
                 CoversList.Images.Add(My.Resources.no_cover)
             End Try
