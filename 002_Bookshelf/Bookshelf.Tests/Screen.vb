@@ -1,4 +1,6 @@
+Imports System.Net
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 
 ' Drives the program's forms as a user would: a library of its own in a new working folder,
 ' modal boxes answered from a timer, and messages pumped while the program works.
@@ -83,11 +85,66 @@ Module Screen
         End While
     End Sub
 
-    ' Closes every form the test left open.
+    ' Serves each request on 127.0.0.1 from the answers kept under its path, the next one each
+    ' time (the last stays); returns the site's address.
+    Function Serve(answers As Dictionary(Of String, Queue(Of Byte()))) As String
+        Dim port = New Random().Next(20000, 60000)
+        Dim listener As New HttpListener()
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Servers.Add(listener)
+        Dim serving As New Threading.Thread(
+            Sub()
+                While listener.IsListening
+                    Try
+                        Dim context = listener.GetContext()
+                        Dim queue = answers(context.Request.Url.AbsolutePath)
+                        Dim body = If(queue.Count > 1, queue.Dequeue(), queue.Peek())
+                        context.Response.OutputStream.Write(body, 0, body.Length)
+                        context.Response.Close()
+                    Catch
+                    End Try
+                End While
+            End Sub) With {.IsBackground = True}
+        serving.Start()
+        Return "http://127.0.0.1:" & port & "/"
+    End Function
+
+    Private ReadOnly Servers As New List(Of HttpListener)
+
+    <DllImport("__Internal")>
+    Private Function mono_runtime_set_main_args(argc As Integer, argv() As String) As Integer
+    End Function
+
+    ' Application.ExecutablePath is the first command-line argument: points it at a copy of the
+    ' program in the working folder, so that the updaters work on the copy, not the test host.
+    Private ReadOnly TestHostArgs As String() = Environment.GetCommandLineArgs()
+
+    Sub RunFromCopy()
+        File.Copy(GetType(Global.Bookshelf.Bookshelf).Assembly.Location, "Bookshelf.exe")
+        mono_runtime_set_main_args(1, {Path.GetFullPath("Bookshelf.exe")})
+    End Sub
+
+    ' Whether data/library/books.xml is there and holds text.
+    Function LibraryHolds(text As String) As Boolean
+        Try
+            Return File.ReadAllText("data/library/books.xml").Contains(text)
+        Catch
+            Return False
+        End Try
+    End Function
+
+    ' Closes every form the test left open, stops the servers and gives the test host back its
+    ' command line.
     Sub CloseAll()
         For Each open In Application.OpenForms.Cast(Of Form)().ToList()
             open.Close()
         Next
         Application.DoEvents()
+        For Each listener In Servers
+            listener.Close()
+        Next
+        Servers.Clear()
+        mono_runtime_set_main_args(TestHostArgs.Length, TestHostArgs)
     End Sub
 End Module

@@ -58,7 +58,7 @@ Public Class Bookshelf
             My.Computer.FileSystem.WriteAllBytes(Path.GetTempPath & "update.ps1", My.Resources.update, False)
         End If
         If UpdateType = 1 Then
-            Process.Start("powershell.exe", "-ExecutionPolicy bypass """ & Path.GetTempPath & "update.ps1"" -name """"""Bookshelf self-updater""""""" & " -url ""https://updates.example/bookshelfFiles/Bookshelf.exe"" -path """"""" & Application.ExecutablePath & """""""")
+            Process.Start("powershell.exe", "-ExecutionPolicy bypass """ & Path.GetTempPath & "update.ps1"" -name """"""Bookshelf self-updater""""""" & " -url """ & My.Settings.UpdateSite & "Bookshelf.exe"" -path """"""" & Application.ExecutablePath & """""""")
         ElseIf UpdateType = 2 Then
             Dim SafeURL As String = If(DatabaseURL, "").Replace("""", "%22").Replace("$", "%24").Replace("`", "%60")
             Process.Start("powershell.exe", "-ExecutionPolicy bypass """ & Path.GetTempPath & "update.ps1"" -name """"""Bookshelf library fallback updater""""""" & " -url """ & SafeURL & """ -path """"""" & Application.StartupPath & "\data\library"""""" -archive -cleanup")
@@ -66,18 +66,18 @@ Public Class Bookshelf
         Me.Close()
     End Sub
     Private Sub BooksToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BooksToolStripMenuItem.Click
-        If Not File.Exists("data\library.conf") Then
+        If Not File.Exists("data/library.conf") Then
             MsgBox("No library URL found!" & vbNewLine & "Please add it by going to File > Change library.", vbCritical, "No library found")
             Exit Sub
         End If
         LoadDatabaseURL()
         If MsgBox("Are you sure you want to update the database?" & vbNewLine & "This will delete the existing one.", vbQuestion + vbCritical + vbYesNo, "Update database") = vbYes Then
             Try
-                If Directory.Exists("data\library") Then
-                    For Each SubDirectory As String In Directory.GetDirectories("data\library")
+                If Directory.Exists("data/library") Then
+                    For Each SubDirectory As String In Directory.GetDirectories("data/library")
                         Directory.Delete(SubDirectory, True)
                     Next
-                    For Each LibraryFile As String In Directory.GetFiles("data\library")
+                    For Each LibraryFile As String In Directory.GetFiles("data/library")
                         File.Delete(LibraryFile)
                     Next
                 End If
@@ -98,7 +98,7 @@ Public Class Bookshelf
     Private Sub ProgramToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProgramToolStripMenuItem.Click
         Try
             Dim LocalVersion As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).ProductVersion.ToString
-            Dim URL As String = "https://updates.example/bookshelfFiles/versionInfo.txt"
+            Dim URL As String = My.Settings.UpdateSite & "versionInfo.txt"
             Dim Request As HttpWebRequest = WebRequest.Create(URL)
             Request.Timeout = 5000
             Dim Response As HttpWebResponse = Request.GetResponse()

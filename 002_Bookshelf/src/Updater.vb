@@ -27,8 +27,8 @@ Public Class Updater
     Public Sub ExtractDatabase()
         Me.Update()
         Try
-            ZipFile.ExtractToDirectory("data\database.zip", "data\library")
-            File.Delete("data\database.zip")
+            ZipFile.ExtractToDirectory("data/database.zip", "data/library")
+            File.Delete("data/database.zip")
             MsgBox("Update complete!", MsgBoxStyle.Information)
             Bookshelf.LoadBooks()
         Catch
