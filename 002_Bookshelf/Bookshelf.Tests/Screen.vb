@@ -75,14 +75,19 @@ Module Screen
         Return found
     End Function
 
-    ' Pumps messages until done is true; fails after a minute.
+    ' Pumps messages until done is true, taking a file that is missing or being written for
+    ' false; fails after a minute.
     Sub WaitFor(done As Func(Of Boolean))
         Dim deadline = DateTime.Now.AddMinutes(1)
-        While Not done()
+        Do
+            Try
+                If done() Then Return
+            Catch ex As IOException
+            End Try
             If DateTime.Now > deadline Then Throw New TimeoutException()
             Application.DoEvents()
             Threading.Thread.Sleep(20)
-        End While
+        Loop
     End Sub
 
     ' Serves each request on 127.0.0.1 from the answers kept under its path, the next one each
@@ -124,15 +129,6 @@ Module Screen
         File.Copy(GetType(Global.Bookshelf.Bookshelf).Assembly.Location, "Bookshelf.exe")
         mono_runtime_set_main_args(1, {Path.GetFullPath("Bookshelf.exe")})
     End Sub
-
-    ' Whether data/library/books.xml is there and holds text.
-    Function LibraryHolds(text As String) As Boolean
-        Try
-            Return File.ReadAllText("data/library/books.xml").Contains(text)
-        Catch
-            Return False
-        End Try
-    End Function
 
     ' Closes every form the test left open, stops the servers and gives the test host back its
     ' command line.

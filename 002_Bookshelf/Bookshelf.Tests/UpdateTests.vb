@@ -75,7 +75,7 @@ Public Class UpdateTests
         WaitFor(Function() Boxes.Count = 2)
         Assert.StartsWith("Error during download: An error occoured while downloading the update.", Boxes(1))
         Assert.True(shelf.IsDisposed)
-        WaitFor(Function() LibraryHolds("New"))
+        WaitFor(Function() File.ReadAllText("data/library/books.xml").Contains("New"))
     End Sub
 
     <Fact>
