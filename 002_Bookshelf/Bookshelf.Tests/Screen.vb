@@ -121,10 +121,10 @@ Module Screen
     Private Function mono_runtime_set_main_args(argc As Integer, argv() As String) As Integer
     End Function
 
-    ' Application.ExecutablePath is the first command-line argument: points it at a copy of the
-    ' program in the working folder, so that the updaters work on the copy, not the test host.
     Private ReadOnly TestHostArgs As String() = Environment.GetCommandLineArgs()
 
+    ' Application.ExecutablePath is the first command-line argument: points it at a copy of the
+    ' program in the working folder, so that the updaters work on the copy, not the test host.
     Sub RunFromCopy()
         File.Copy(GetType(Global.Bookshelf.Bookshelf).Assembly.Location, "Bookshelf.exe")
         mono_runtime_set_main_args(1, {Path.GetFullPath("Bookshelf.exe")})

@@ -6,7 +6,6 @@ Public Class UpdateTests
     Implements IDisposable
 
     Private ReadOnly Forms As Global.Bookshelf.My.MyProject.MyForms = Global.Bookshelf.My.MyProject.Forms
-    Private ReadOnly OriginalArgs As String() = Environment.GetCommandLineArgs()
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
