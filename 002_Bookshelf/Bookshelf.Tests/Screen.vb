@@ -46,20 +46,22 @@ Module Screen
     End Sub
 
     ' Hands each form that opens from now on to act, until act returns True for one of them.
+    ' After a minute without, it closes the forms that opened, so that no modal box waits for ever.
     Sub OnNextForm(act As Func(Of Form, Boolean))
         Dim known = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim deadline = DateTime.Now.AddMinutes(1)
         Dim timer As New Timer With {.Interval = 200}
+        Timers.Add(timer)
         AddHandler timer.Tick,
             Sub()
-                For Each opened In Application.OpenForms.Cast(Of Form)().Except(known).ToList()
-                    If act(opened) Then
-                        timer.Stop()
-                        Exit For
-                    End If
-                Next
+                Dim opened = Application.OpenForms.Cast(Of Form)().Except(known).ToList()
+                If opened.Any(act) OrElse DateTime.Now > deadline Then timer.Stop()
+                If DateTime.Now > deadline Then opened.ForEach(Sub(f) f.Close())
             End Sub
         timer.Start()
     End Sub
+
+    Private ReadOnly Timers As New List(Of Timer)
 
     ' Calls a control's protected On<Event> method, as a user's action would.
     Sub Raise(control As Control, method As String, Optional e As EventArgs = Nothing)
@@ -130,12 +132,14 @@ Module Screen
         mono_runtime_set_main_args(1, {Path.GetFullPath("Bookshelf.exe")})
     End Sub
 
-    ' Closes every form the test left open, stops the servers and gives the test host back its
-    ' command line.
+    ' Closes every form the test left open, stops the timers and servers, and gives the test
+    ' host back its command line.
     Sub CloseAll()
         For Each open In Application.OpenForms.Cast(Of Form)().ToList()
             open.Close()
         Next
+        Timers.ForEach(Sub(t) t.Stop())
+        Timers.Clear()
         Application.DoEvents()
         For Each listener In Servers
             listener.Close()
