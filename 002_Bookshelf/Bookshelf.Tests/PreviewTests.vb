@@ -2,13 +2,7 @@ Imports Bookshelf
 
 ' Book details and the chapter preview.
 Public Class PreviewTests
-    Implements IDisposable
-
-    Private ReadOnly Forms As Global.Bookshelf.My.MyProject.MyForms = Global.Bookshelf.My.MyProject.Forms
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ScreenTests
 
     ' A book of one chapter with pages of 40, 50 and 60 pixels' width.
     Private Function OpenPreview() As BookPreview

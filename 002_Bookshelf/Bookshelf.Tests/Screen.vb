@@ -6,6 +6,17 @@ Imports System.Runtime.InteropServices
 ' modal boxes answered from a timer, and messages pumped while the program works.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+' The base of the test classes: the program's My.Forms, and CloseAll after each test.
+Public MustInherit Class ScreenTests
+    Implements IDisposable
+
+    Friend ReadOnly Forms As Global.Bookshelf.My.MyProject.MyForms = Global.Bookshelf.My.MyProject.Forms
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class
+
 Module Screen
     ' Title and text of each box that Answer clicked, oldest first.
     Public ReadOnly Boxes As New List(Of String)

@@ -2,13 +2,7 @@ Imports Bookshelf
 
 ' The shelf: the start, File > Change library... and File > Exit.
 Public Class ShelfTests
-    Implements IDisposable
-
-    Private ReadOnly Forms As Global.Bookshelf.My.MyProject.MyForms = Global.Bookshelf.My.MyProject.Forms
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ScreenTests
 
     <Fact>
     Public Sub StartListsTheBooksByTitleInOrder()

@@ -3,13 +3,7 @@ Imports Bookshelf
 
 ' Update > Books, the fallback library updater and Update > Program.
 Public Class UpdateTests
-    Implements IDisposable
-
-    Private ReadOnly Forms As Global.Bookshelf.My.MyProject.MyForms = Global.Bookshelf.My.MyProject.Forms
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ScreenTests
 
     ' A library zip of books with these titles.
     Private Function LibraryZip(ParamArray titles() As String) As Byte()
