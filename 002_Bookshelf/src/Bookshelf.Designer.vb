@@ -98,6 +98,7 @@ Partial Class Bookshelf
         '
         'BooksDisplay
         '
+        Me.BooksDisplay.BackColor = System.Drawing.Color.FromArgb(CType(CType(74, Byte), Integer), CType(CType(47, Byte), Integer), CType(CType(27, Byte), Integer))
         Me.BooksDisplay.BackgroundImage = My.Resources.Resources.wood
         Me.BooksDisplay.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.BooksDisplay.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
