@@ -84,8 +84,12 @@ Public Class BookPreview
 
         Dim g As Graphics = Graphics.FromImage(bmpZoom)
         g.DrawImage(bmp, 0, 0, bmpZoom.Width, bmpZoom.Height)
+        g.Dispose()
 
+        ' The unzoomed page stays, as the source of the next zoom; the zoom it replaces goes.
+        Dim OldImage As Image = PageViewer.Image
         PageViewer.Image = bmpZoom
+        If OldImage IsNot bmp Then OldImage.Dispose()
         Dim m_ScrollSize As New System.Drawing.Size(PageViewer.Image.Width, PageViewer.Image.Height)
         PagePanel.AutoScrollMinSize = m_ScrollSize
 
@@ -123,8 +127,15 @@ Public Class BookPreview
                     PageToolStripMenuItem.Enabled = False
                 End If
             End If
-            bmp = New Bitmap(Image.FromFile("data/library/" & PageList(CurrentPage)))
+            Dim OldPage As Bitmap = bmp
+            Dim OldImage As Image = PageViewer.Image
+            ' A copy, so that the page's file is not held open.
+            Dim PageFile As Image = Image.FromFile("data/library/" & PageList(CurrentPage))
+            bmp = New Bitmap(PageFile)
+            PageFile.Dispose()
             PageViewer.Image = bmp
+            If OldImage IsNot OldPage Then OldImage.Dispose()
+            If OldPage IsNot Nothing Then OldPage.Dispose()
             If ZoomFactor <> 1 Then
                 ' A factor of 1 reapplies the current zoom to the newly loaded page.
                 GetZoom(1, True)
