@@ -71,7 +71,7 @@ Public Class Bookshelf
             Exit Sub
         End If
         LoadDatabaseURL()
-        If MsgBox("Are you sure you want to update the database?" & vbNewLine & "This will delete the existing one.", vbQuestion + vbCritical + vbYesNo, "Update database") = vbYes Then
+        If MsgBox("Are you sure you want to update the database?" & vbNewLine & "This will delete the existing one.", vbQuestion + vbYesNo, "Update database") = vbYes Then
             Try
                 If Directory.Exists("data/library") Then
                     For Each SubDirectory As String In Directory.GetDirectories("data/library")
