@@ -51,12 +51,12 @@ Public Class PreviewTests
         Assert.Equal("Dune - Two", preview.Text)
         Assert.Equal(1000, preview.PageViewer.Image.Width)
 
-        preview.PageToolStripMenuItem1.PerformClick()
+        preview.NextPageToolStripMenuItem.PerformClick()
         Assert.Equal(40, preview.PageViewer.Image.Width)
-        preview.PageToolStripMenuItem.PerformClick()
-        preview.ZoomToolStripMenuItem1.PerformClick()
+        preview.PreviousPageToolStripMenuItem.PerformClick()
+        preview.ZoomInToolStripMenuItem.PerformClick()
         Assert.Equal(1500, preview.PageViewer.Image.Width)
-        preview.ZoomToolStripMenuItem.PerformClick()
+        preview.ZoomOutToolStripMenuItem.PerformClick()
         Assert.Equal(1000, preview.PageViewer.Image.Width)
         preview.RotateToolStripMenuItem.PerformClick()
         Assert.Equal(1200, preview.PageViewer.Image.Width)
@@ -68,46 +68,46 @@ Public Class PreviewTests
     <Fact>
     Public Sub PageItemsAreOffAtTheEnds()
         Dim preview = OpenPreview()
-        Assert.False(preview.PageToolStripMenuItem.Enabled)
-        preview.PageToolStripMenuItem1.PerformClick()
-        Assert.True(preview.PageToolStripMenuItem.Enabled AndAlso preview.PageToolStripMenuItem1.Enabled)
-        preview.PageToolStripMenuItem1.PerformClick()
+        Assert.False(preview.PreviousPageToolStripMenuItem.Enabled)
+        preview.NextPageToolStripMenuItem.PerformClick()
+        Assert.True(preview.PreviousPageToolStripMenuItem.Enabled AndAlso preview.NextPageToolStripMenuItem.Enabled)
+        preview.NextPageToolStripMenuItem.PerformClick()
         Assert.Equal(60, preview.PageViewer.Image.Width)
-        Assert.False(preview.PageToolStripMenuItem1.Enabled)
-        preview.PageToolStripMenuItem.PerformClick()
-        preview.PageToolStripMenuItem.PerformClick()
+        Assert.False(preview.NextPageToolStripMenuItem.Enabled)
+        preview.PreviousPageToolStripMenuItem.PerformClick()
+        preview.PreviousPageToolStripMenuItem.PerformClick()
         Assert.Equal(40, preview.PageViewer.Image.Width)
-        Assert.False(preview.PageToolStripMenuItem.Enabled)
-        Assert.True(preview.PageToolStripMenuItem1.Enabled)
+        Assert.False(preview.PreviousPageToolStripMenuItem.Enabled)
+        Assert.True(preview.NextPageToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>
     Public Sub ZoomItemsAreOffPastTheBounds()
         Dim preview = OpenPreview()
         For i = 1 To 3
-            Assert.True(preview.ZoomToolStripMenuItem1.Enabled)
-            preview.ZoomToolStripMenuItem1.PerformClick()
+            Assert.True(preview.ZoomInToolStripMenuItem.Enabled)
+            preview.ZoomInToolStripMenuItem.PerformClick()
         Next
         Assert.Equal(135, preview.PageViewer.Image.Width)
-        Assert.False(preview.ZoomToolStripMenuItem1.Enabled)
+        Assert.False(preview.ZoomInToolStripMenuItem.Enabled)
         For i = 1 To 8
-            Assert.True(preview.ZoomToolStripMenuItem.Enabled)
-            preview.ZoomToolStripMenuItem.PerformClick()
+            Assert.True(preview.ZoomOutToolStripMenuItem.Enabled)
+            preview.ZoomOutToolStripMenuItem.PerformClick()
         Next
         Assert.Equal(5, preview.PageViewer.Image.Width)
-        Assert.False(preview.ZoomToolStripMenuItem.Enabled)
-        Assert.True(preview.ZoomToolStripMenuItem1.Enabled)
+        Assert.False(preview.ZoomOutToolStripMenuItem.Enabled)
+        Assert.True(preview.ZoomInToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>
     Public Sub ResetUndoesRotateAndZoom()
         Dim preview = OpenPreview()
-        preview.ZoomToolStripMenuItem1.PerformClick()
+        preview.ZoomInToolStripMenuItem.PerformClick()
         preview.RotateToolStripMenuItem.PerformClick()
         Assert.Equal(New Size(90, 60), preview.PageViewer.Image.Size)
         preview.ResetToolStripMenuItem.PerformClick()
         Assert.Equal(New Size(40, 60), preview.PageViewer.Image.Size)
-        preview.ZoomToolStripMenuItem1.PerformClick()
+        preview.ZoomInToolStripMenuItem.PerformClick()
         Assert.Equal(60, preview.PageViewer.Image.Width)
     End Sub
 End Class

@@ -24,12 +24,12 @@ Partial Class BookPreview
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(BookPreview))
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.PageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ZoomToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PreviousPageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ZoomOutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ResetToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RotateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ZoomToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PageToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ZoomInToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NextPageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.PagePanel = New System.Windows.Forms.Panel()
         Me.PageViewer = New System.Windows.Forms.PictureBox()
@@ -44,7 +44,7 @@ Partial Class BookPreview
         Me.MenuStrip1.BackColor = System.Drawing.Color.WhiteSmoke
         Me.MenuStrip1.Dock = System.Windows.Forms.DockStyle.None
         Me.MenuStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PageToolStripMenuItem, Me.ZoomToolStripMenuItem, Me.ResetToolStripMenuItem, Me.RotateToolStripMenuItem, Me.ZoomToolStripMenuItem1, Me.PageToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PreviousPageToolStripMenuItem, Me.ZoomOutToolStripMenuItem, Me.ResetToolStripMenuItem, Me.RotateToolStripMenuItem, Me.ZoomInToolStripMenuItem, Me.NextPageToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(179, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -53,20 +53,20 @@ Partial Class BookPreview
         Me.MenuStrip1.TabIndex = 0
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        'PageToolStripMenuItem
+        'PreviousPageToolStripMenuItem
         '
-        Me.PageToolStripMenuItem.Enabled = False
-        Me.PageToolStripMenuItem.Image = My.Resources.Resources.pagePrev
-        Me.PageToolStripMenuItem.Name = "PageToolStripMenuItem"
-        Me.PageToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
-        Me.PageToolStripMenuItem.ToolTipText = "Previous Page"
+        Me.PreviousPageToolStripMenuItem.Enabled = False
+        Me.PreviousPageToolStripMenuItem.Image = My.Resources.Resources.pagePrev
+        Me.PreviousPageToolStripMenuItem.Name = "PreviousPageToolStripMenuItem"
+        Me.PreviousPageToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
+        Me.PreviousPageToolStripMenuItem.ToolTipText = "Previous Page"
         '
-        'ZoomToolStripMenuItem
+        'ZoomOutToolStripMenuItem
         '
-        Me.ZoomToolStripMenuItem.Image = My.Resources.Resources.zoomOut
-        Me.ZoomToolStripMenuItem.Name = "ZoomToolStripMenuItem"
-        Me.ZoomToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
-        Me.ZoomToolStripMenuItem.ToolTipText = "Zoom Out"
+        Me.ZoomOutToolStripMenuItem.Image = My.Resources.Resources.zoomOut
+        Me.ZoomOutToolStripMenuItem.Name = "ZoomOutToolStripMenuItem"
+        Me.ZoomOutToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
+        Me.ZoomOutToolStripMenuItem.ToolTipText = "Zoom Out"
         '
         'ResetToolStripMenuItem
         '
@@ -82,19 +82,19 @@ Partial Class BookPreview
         Me.RotateToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
         Me.RotateToolStripMenuItem.ToolTipText = "Rotate 90°"
         '
-        'ZoomToolStripMenuItem1
+        'ZoomInToolStripMenuItem
         '
-        Me.ZoomToolStripMenuItem1.Image = My.Resources.Resources.zoomIn
-        Me.ZoomToolStripMenuItem1.Name = "ZoomToolStripMenuItem1"
-        Me.ZoomToolStripMenuItem1.Size = New System.Drawing.Size(36, 28)
-        Me.ZoomToolStripMenuItem1.ToolTipText = "Zoom In"
+        Me.ZoomInToolStripMenuItem.Image = My.Resources.Resources.zoomIn
+        Me.ZoomInToolStripMenuItem.Name = "ZoomInToolStripMenuItem"
+        Me.ZoomInToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
+        Me.ZoomInToolStripMenuItem.ToolTipText = "Zoom In"
         '
-        'PageToolStripMenuItem1
+        'NextPageToolStripMenuItem
         '
-        Me.PageToolStripMenuItem1.Image = My.Resources.Resources.pageNext
-        Me.PageToolStripMenuItem1.Name = "PageToolStripMenuItem1"
-        Me.PageToolStripMenuItem1.Size = New System.Drawing.Size(36, 28)
-        Me.PageToolStripMenuItem1.ToolTipText = "Next Page"
+        Me.NextPageToolStripMenuItem.Image = My.Resources.Resources.pageNext
+        Me.NextPageToolStripMenuItem.Name = "NextPageToolStripMenuItem"
+        Me.NextPageToolStripMenuItem.Size = New System.Drawing.Size(36, 28)
+        Me.NextPageToolStripMenuItem.ToolTipText = "Next Page"
         '
         'TableLayoutPanel1
         '
@@ -153,10 +153,10 @@ Partial Class BookPreview
 
     End Sub
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents PageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ZoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ZoomToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PageToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreviousPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZoomOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZoomInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents PagePanel As System.Windows.Forms.Panel
     Friend WithEvents PageViewer As System.Windows.Forms.PictureBox

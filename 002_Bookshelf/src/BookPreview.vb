@@ -96,14 +96,14 @@ Public Class BookPreview
         ' With 1.5 steps from 1, zoom-in disables after 3 steps (3.375) and zoom-out after 5 steps
         ' (about 0.132).
         If ZoomFactor > 3 Then
-            ZoomToolStripMenuItem1.Enabled = False
-            ZoomToolStripMenuItem.Enabled = True
+            ZoomInToolStripMenuItem.Enabled = False
+            ZoomOutToolStripMenuItem.Enabled = True
         ElseIf ZoomFactor < 0.14 Then
-            ZoomToolStripMenuItem1.Enabled = True
-            ZoomToolStripMenuItem.Enabled = False
+            ZoomInToolStripMenuItem.Enabled = True
+            ZoomOutToolStripMenuItem.Enabled = False
         Else
-            ZoomToolStripMenuItem1.Enabled = True
-            ZoomToolStripMenuItem.Enabled = True
+            ZoomInToolStripMenuItem.Enabled = True
+            ZoomOutToolStripMenuItem.Enabled = True
         End If
         GC.Collect()
     End Sub
@@ -116,15 +116,15 @@ Public Class BookPreview
                 ZoomFactor = 1
             ElseIf mode = 1 Then
                 CurrentPage += 1
-                PageToolStripMenuItem.Enabled = True
+                PreviousPageToolStripMenuItem.Enabled = True
                 If CurrentPage = PageAmount Then
-                    PageToolStripMenuItem1.Enabled = False
+                    NextPageToolStripMenuItem.Enabled = False
                 End If
             ElseIf mode = -1 Then
                 CurrentPage -= 1
-                PageToolStripMenuItem1.Enabled = True
+                NextPageToolStripMenuItem.Enabled = True
                 If CurrentPage = 0 Then
-                    PageToolStripMenuItem.Enabled = False
+                    PreviousPageToolStripMenuItem.Enabled = False
                 End If
             End If
             Dim OldPage As Bitmap = bmp
@@ -148,11 +148,11 @@ Public Class BookPreview
     End Sub
 
 
-    Private Sub ZoomToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ZoomToolStripMenuItem1.Click
+    Private Sub ZoomInToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomInToolStripMenuItem.Click
         GetZoom(1.5, True)
     End Sub
 
-    Private Sub ZoomToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomToolStripMenuItem.Click
+    Private Sub ZoomOutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZoomOutToolStripMenuItem.Click
         GetZoom(1.5, False)
     End Sub
 
@@ -160,11 +160,11 @@ Public Class BookPreview
         ChangePage(0)
     End Sub
 
-    Private Sub PageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PageToolStripMenuItem.Click
+    Private Sub PreviousPageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PreviousPageToolStripMenuItem.Click
         ChangePage(-1)
     End Sub
 
-    Private Sub PageToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PageToolStripMenuItem1.Click
+    Private Sub NextPageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NextPageToolStripMenuItem.Click
         ChangePage(1)
     End Sub
 
