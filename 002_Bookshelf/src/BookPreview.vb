@@ -18,14 +18,14 @@ Public Class BookPreview
     Private Sub BookPreview_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim Doc As New XmlDocument()
         Doc.Load("data/library/books.xml")
-        Dim NoodeList As XmlNodeList = Doc.SelectNodes("/library/book")
+        Dim NodeList As XmlNodeList = Doc.SelectNodes("/library/book")
         ' BookID and ChapterID are zero-based positions in document order, not attribute values,
         ' and must be set before the form loads.
-        NoodeList = NoodeList.Item(BookID).SelectNodes("chapter")
-        NoodeList = NoodeList.Item(ChapterID).SelectNodes("page")
+        NodeList = NodeList.Item(BookID).SelectNodes("chapter")
+        NodeList = NodeList.Item(ChapterID).SelectNodes("page")
         Dim Page As XmlNode
         Dim i As Integer = 0
-        For Each Page In NoodeList
+        For Each Page In NodeList
             PageList(i) = Page.Attributes.GetNamedItem("image").Value
             i += 1
         Next
@@ -69,7 +69,7 @@ Public Class BookPreview
     End Sub
 
 
-    Private Sub GetZoom(zoomSize As String, zoomIn As Boolean)
+    Private Sub GetZoom(zoomSize As Double, zoomIn As Boolean)
         If zoomIn = True Then
             ZoomFactor *= zoomSize
         Else
@@ -90,8 +90,7 @@ Public Class BookPreview
         Dim OldImage As Image = PageViewer.Image
         PageViewer.Image = bmpZoom
         If OldImage IsNot bmp Then OldImage.Dispose()
-        Dim m_ScrollSize As New System.Drawing.Size(PageViewer.Image.Width, PageViewer.Image.Height)
-        PagePanel.AutoScrollMinSize = m_ScrollSize
+        PagePanel.AutoScrollMinSize = PageViewer.Image.Size
 
         ' With 1.5 steps from 1, zoom-in disables after 3 steps (3.375) and zoom-out after 5 steps
         ' (about 0.132).
