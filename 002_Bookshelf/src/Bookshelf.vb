@@ -97,7 +97,7 @@ Public Class Bookshelf
 
     Private Sub ProgramToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProgramToolStripMenuItem.Click
         Try
-            Dim LocalVersion As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).ProductVersion.ToString
+            Dim LocalVersion As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).ProductVersion
             Dim URL As String = My.Settings.UpdateSite & "versionInfo.txt"
             Dim Request As HttpWebRequest = WebRequest.Create(URL)
             Request.Timeout = 5000
